@@ -18,6 +18,27 @@ Partial Public Class Form1
 		System.Windows.Forms.Application.Run(New Form1())
 	End Sub
 
+	Private Sub mnuFileOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+		openFileDlg.Filter = FileFilter
+		If (openFileDlg.ShowDialog() = DialogResult.OK) Then
+			Dim sr As System.IO.StreamReader = Nothing
+			Try
+				sr = System.IO.File.OpenText(openFileDlg.FileName)
+				txtBox.Text = sr.ReadToEnd()
+				Filename = openFileDlg.FileName
+				Me.Text = "EditorVB - " & Filename
+			Catch exIO As System.IO.IOException
+				MessageBox.Show("IOエラー：" & exIO.ToString())
+			Catch ex As Exception
+				MessageBox.Show("エラー：" & ex.ToString())
+			Finally
+				If sr IsNot Nothing Then
+					sr.Close()
+				End If
+			End Try
+		End If
+	End Sub
+
 	Private Sub mnuFileSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileSaveAs.Click
 		' Filename is empty until the first successful dialog, so this replaces the designer's
 		' default name.
