@@ -50,7 +50,7 @@ Partial Public Class Form1
 			Try
 				sw = System.IO.File.CreateText(Filename)
 				sw.Write(txtBox.Text)
-				Me.Text = "EditorCS - " & Filename
+				Me.Text = "EditorVB - " & Filename
 			Catch exIO As System.IO.IOException
 				MessageBox.Show("IOエラー：" & exIO.ToString())
 			Catch ex As Exception
