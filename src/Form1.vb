@@ -76,11 +76,11 @@ Partial Public Class Form1
 	End Sub
 
 	Private Sub txtBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtBox.TextChanged
-        dispTextSize(txtBox.TextLength)
+        dispTextSize(System.Text.Encoding.UTF8.GetByteCount(txtBox.Text))
     End Sub
 
 	Private Sub dispTextSize(ByVal len As Integer)
-		' len is TextLength, a character count, e.g. "あい" gives 2.
+		' len is the text's size in bytes as 保存 writes it (UTF-8), e.g. "あい" gives 6.
 		statusBar1.Text = String.Format("{0}ﾊﾞｲﾄ", len)
 	End Sub
 End Class

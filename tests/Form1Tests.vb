@@ -61,7 +61,7 @@ Public Class Form1Tests
 		Using f As New Form1()
 			f.Show()
 			f.txtBox.Text = "あいう"
-			Assert.Equal("3ﾊﾞｲﾄ", f.statusBar1.Text)
+			Assert.Equal("9ﾊﾞｲﾄ", f.statusBar1.Text)
 		End Using
 	End Sub
 
@@ -74,7 +74,7 @@ Public Class Form1Tests
 			Assert.Null(Answer(f, f.mnuFileOpen, name))
 			Assert.StartsWith("ﾃｷｽﾄﾌｧｲﾙ(*.txt)|*.txt|", f.openFileDlg.Filter)
 			Assert.Equal(text, f.txtBox.Text)
-			Assert.Equal(text.Length & "ﾊﾞｲﾄ", f.statusBar1.Text)
+			Assert.Equal(New FileInfo(name).Length & "ﾊﾞｲﾄ", f.statusBar1.Text)
 			Assert.Equal("EditorVB - " & name, f.Text)
 			Answer(f, f.mnuFileSaveAs, Nothing)
 			Assert.Equal(name, f.saveFileDlg.FileName)
